@@ -138,7 +138,7 @@ Public Class XML2Word
 
             ldDate = CDate(loLastMelding.Eind)
             lcDate = ldDate.ToString("ddMMyyyy")
-            toPrj.PRJ_START_DDMMYY = lcDate.Substring(0, 2) & "/" & lcDate.Substring(2, 2) & "/" & lcDate.Substring(4, 4)
+            toPrj.PRJ_EIND_DDMMYY = lcDate.Substring(0, 2) & "/" & lcDate.Substring(2, 2) & "/" & lcDate.Substring(4, 4)
 
             'nen2991 van laatste ingevoerde melding
             Dim loInventarisaties = From inv In xmlFile.Elements("inventarisaties") Select inv
