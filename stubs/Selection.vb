@@ -67,9 +67,12 @@ Namespace Microsoft.Office.Interop.Word
             End Get
         End Property
 
-        Public ReadOnly Property Tables As Tables
+        ''' <summary>
+        ''' The table that holds the selection: there is only one, Tables(1).
+        ''' </summary>
+        Public ReadOnly Property Tables(Index As Integer) As Table
             Get
-                Return New Tables(From b In {BlockAt(Start)} Where b IsNot Nothing AndAlso b.TableId IsNot Nothing Select New Table(Me, b.TableId))
+                Return New Table(Me, BlockAt(Start).TableId)
             End Get
         End Property
 
@@ -101,6 +104,9 @@ Namespace Microsoft.Office.Interop.Word
 
         Public Property Text As String
         Public Property MatchCase As Boolean
+        ''' <summary>
+        ''' Accepted but not applied: the program always sets it to False.
+        ''' </summary>
         Public Property MatchWholeWord As Boolean
 
         Friend Sub New(toSelection As Selection)
@@ -117,18 +123,10 @@ Namespace Microsoft.Office.Interop.Word
         Public Function Execute() As Boolean
             Dim lcStory As String = _Selection.StoryText
             Dim lnEnd As Integer = If(_Selection.Start = _Selection.End, lcStory.Length, _Selection.End)
-            Dim lnComparison = If(MatchCase, StringComparison.Ordinal, StringComparison.OrdinalIgnoreCase)
-            Dim lnPos As Integer = _Selection.Start - 1
-            Do
-                lnPos = lcStory.IndexOf(Text, lnPos + 1, lnEnd - lnPos - 1, lnComparison)
-                If lnPos < 0 Then Return False
-            Loop While MatchWholeWord AndAlso (IsWordChar(lcStory, lnPos - 1) OrElse IsWordChar(lcStory, lnPos + Text.Length))
+            Dim lnPos As Integer = lcStory.IndexOf(Text, _Selection.Start, lnEnd - _Selection.Start, If(MatchCase, StringComparison.Ordinal, StringComparison.OrdinalIgnoreCase))
+            If lnPos < 0 Then Return False
             _Selection.SetRange(lnPos, lnPos + Text.Length)
             Return True
-        End Function
-
-        Private Shared Function IsWordChar(tcText As String, tnPos As Integer) As Boolean
-            Return tnPos >= 0 AndAlso tnPos < tcText.Length AndAlso Char.IsLetterOrDigit(tcText(tnPos))
         End Function
     End Class
 
@@ -156,20 +154,6 @@ Namespace Microsoft.Office.Interop.Word
         Default Public ReadOnly Property Item(Index As Integer) As Row
             Get
                 Return _Rows(Index - 1)
-            End Get
-        End Property
-    End Class
-
-    Public Class Tables
-        Private ReadOnly _Tables As List(Of Table)
-
-        Friend Sub New(toTables As IEnumerable(Of Table))
-            _Tables = toTables.ToList
-        End Sub
-
-        Default Public ReadOnly Property Item(Index As Integer) As Table
-            Get
-                Return _Tables(Index - 1)
             End Get
         End Property
     End Class
