@@ -47,7 +47,7 @@ Public Class EnumTeksten
         aEnumTeksten.Add("INVENTARISEERDER", "Inventarisatie (Type A)")
         aEnumTeksten.Add("INVENTARISEERDER_TYPEB", "Inventarisatie (Type B)")
         aEnumTeksten.Add("INVENTARISEERDER_NEN2991", "NEN 2991 Onderzoek")
-        aEnumTeksten.Add("VERWIJDERAAR", "Inventarisatie")
+        aEnumTeksten.Add("VERWIJDERAAR", "Verwijdering")
         aEnumTeksten.Add("EINDMETING", "Eindmeting")
         aEnumTeksten.Add("STORT", "Stort")
     End Sub
@@ -60,7 +60,7 @@ Public Class EnumTeksten
     Sub Enum_DOCUMENT(ByRef aEnumTeksten As Dictionary(Of String, String))
         aEnumTeksten.Add("FOTO_BRON", "Foto bron")
         aEnumTeksten.Add("INVENTARISATIERAPPORT", "Inventarisatierapport")
-        aEnumTeksten.Add("NEN2991RAPPORT", "EN2991 rapport")
+        aEnumTeksten.Add("NEN2991RAPPORT", "NEN2991 rapport")
         aEnumTeksten.Add("PLATTEGROND", "Plattegrond")
         aEnumTeksten.Add("VRIJGAVECERTIFICAAT", "Vrijgavecertificaat")
         aEnumTeksten.Add("AFKEURING", "Afkeuringscertificaat")
@@ -150,11 +150,11 @@ Public Class EnumTeksten
         aEnumTeksten.Add("ML", "milliliter")
         aEnumTeksten.Add("L", "liter")
         aEnumTeksten.Add("M3", "M3")
-        aEnumTeksten.Add("STUKS", "m3")
+        aEnumTeksten.Add("STUKS", "Stuks")
     End Sub
 
     Sub Enum_ASBEST_HOEVEELHEID(ByRef aEnumTeksten As Dictionary(Of String, String))
-        aEnumTeksten.Add("BEREKENDE_HOEVEELHEID", "Geschatte hoeveelheid")
+        aEnumTeksten.Add("BEREKENDE_HOEVEELHEID", "Berekende hoeveelheid")
         aEnumTeksten.Add("GEMETEN_HOEVEELHEID", "Gemeten hoeveelheid")
         aEnumTeksten.Add("GESCHATTE_HOEVEELHEID", "Geschatte hoeveelheid")
     End Sub

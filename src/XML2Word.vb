@@ -117,7 +117,7 @@ Public Class XML2Word
         ' template placeholders are emptied rather than left visible.
         If loAllMeldingen.Count = 0 Then
             toPrj.PRJ_START_DDMMYY = ""
-            toPrj.PRJ_START_DDMMYY = ""
+            toPrj.PRJ_EIND_DDMMYY = ""
             toPrj.PRJ_NEN2991 = ""
             toBE.Add(New BouwkundigeEenheid("", ""))
             toAHMat.Add(New AsbesthoudendeMateriaal("", "", "", "", "", "", "", ""))

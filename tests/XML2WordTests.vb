@@ -70,6 +70,18 @@ Public Class XML2WordTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub EnumTeksten_NamesThePiecesUnitAndTheRemovalCommission()
+        Dim loVolume As New Dictionary(Of String, String)
+        Dim loOpdracht As New Dictionary(Of String, String)
+        Dim loTeksten As New EnumTeksten()
+        loTeksten.Enum_ASBEST_EENHEID_VOLUME(loVolume)
+        loTeksten.Enum_OPDRACHT_TYPE(loOpdracht)
+
+        Assert.Equal("Stuks", loVolume("STUKS"))
+        Assert.Equal("Verwijdering", loOpdracht("VERWIJDERAAR"))
+    End Sub
+
     ''' <summary>
     ''' Runs ConvertXML2Word and returns what the shown document wrote to standard output.
     ''' </summary>
