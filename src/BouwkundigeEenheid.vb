@@ -1,14 +1,10 @@
 Public Class BouwkundigeEenheid
-    ''' <summary>
-    ''' Only the String setters below write these fields, so they hold a String or Nothing and the
-    ''' CStr in each getter cannot fail.
-    ''' </summary>
-    Private _BEH_NAAM As Object
-    Private _BEH_TOELICHTING As Object
+    Private _BEH_NAAM As String
+    Private _BEH_TOELICHTING As String
 
     Property BEH_NAAM As String
         Get
-            Return CStr(_BEH_NAAM)
+            Return _BEH_NAAM
         End Get
         Set(value As String)
             _BEH_NAAM = value
@@ -17,7 +13,7 @@ Public Class BouwkundigeEenheid
 
     Property BEH_TOELICHTING As String
         Get
-            Return CStr(_BEH_TOELICHTING)
+            Return _BEH_TOELICHTING
         End Get
         Set(value As String)
             _BEH_TOELICHTING = value
