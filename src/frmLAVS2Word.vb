@@ -5,11 +5,11 @@ Public Class frmLAVS2Word
     ''' <summary>
     ''' FileOk fires only when a file is confirmed, so cancelling leaves the box as it was.
     ''' </summary>
-    Private Sub OpenFileDialog1_FileOk(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles OpenFileDialog.FileOk
+    Private Sub OpenFileDialog_FileOk(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles OpenFileDialog.FileOk
         txtXMLFile.Text = OpenFileDialog.FileName
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles cmdXMLFile.Click
+    Private Sub cmdXMLFile_Click(sender As Object, e As EventArgs) Handles cmdXMLFile.Click
         OpenFileDialog.ShowDialog()
     End Sub
 
