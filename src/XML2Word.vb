@@ -37,7 +37,7 @@ Public Class XML2Word
     Public Sub ReadData(ByRef tcFile As String, ByRef toPrj As AsbestProject, ByRef toPrjMon As Collection, ByRef toBE As Collection, ByRef toAHMat As Collection, ByRef toAHLoc As Collection, ByRef toNietAhBron As Collection, ByRef toPrjDocs As Collection)
 
         Dim loBouwEenheid As BouwkundigeEenheid
-        Dim loAHLevel As AsbesthoudendeMateriaal
+        Dim loAHMateriaal As AsbesthoudendeMateriaal
         Dim loAHLoc As LocatieAhBron
         Dim loNietAhBron As NietAhBron
         Dim loDocument As AsbestDocument
@@ -168,7 +168,7 @@ Public Class XML2Word
             'AH MATERIAAL
             Dim loBronnen = From bron1 In loLastInv.Elements("bronnen").Elements("brontype") Where (bron1.Element("asbesthoudend").Element("naam") = "JA" Or bron1.Element("asbesthoudend").Element("naam") = "VERDACHT") Select bron1
 
-            loAHLevel = Nothing
+            loAHMateriaal = Nothing
 
             Dim lcName As String = ""
             Dim lcAH As String = ""
@@ -235,8 +235,8 @@ Public Class XML2Word
 
                     ' The lc variables live outside the loop but are all reassigned each pass,
                     ' so no value carries over from the previous source.
-                    loAHLevel = New AsbesthoudendeMateriaal(lcName, lcAH, lcMat, lcMtd, lcMTDV, lcSMA, lcMtr, lcOpm)
-                    toAHMat.Add(loAHLevel)
+                    loAHMateriaal = New AsbesthoudendeMateriaal(lcName, lcAH, lcMat, lcMtd, lcMTDV, lcSMA, lcMtr, lcOpm)
+                    toAHMat.Add(loAHMateriaal)
 
                 Next
             End If
@@ -255,12 +255,12 @@ Public Class XML2Word
             ' Each bronnen element is one location row. A bronnen without
             ' brontype/asbesthoudend/naam throws NullReferenceException inside this Where, and
             ' that is not caught in this Sub.
-            Dim loAHLoc1 = From bron In loLastInv.Elements("bronnen") Where (bron.Element("brontype").Element("asbesthoudend").Element("naam") = "JA" Or bron.Element("brontype").Element("asbesthoudend").Element("naam") = "VERDACHT" Or bron.Element("brontype").Element("asbesthoudend").Element("naam") = "JA_INTECHNIUM") Select bron
+            Dim loAHLocaties = From bron In loLastInv.Elements("bronnen") Where (bron.Element("brontype").Element("asbesthoudend").Element("naam") = "JA" Or bron.Element("brontype").Element("asbesthoudend").Element("naam") = "VERDACHT" Or bron.Element("brontype").Element("asbesthoudend").Element("naam") = "JA_INTECHNIUM") Select bron
 
-            If loAHLoc1.Count = 0 Then
+            If loAHLocaties.Count = 0 Then
                 toAHLoc.Add(New LocatieAhBron("", "", "", "", "", "", ""))
             Else
-                For Each ent In loAHLoc1
+                For Each ent In loAHLocaties
 
                     Try
                         lcBrontype = ReadElementValue(ent, "brontype", "naam")
@@ -311,7 +311,7 @@ Public Class XML2Word
 
             '
             'Niet AH BRON
-            Dim loNietAhBron1 = From bron1 In loLastInv.Elements("bronnen").Elements("brontype") Where bron1.Element("asbesthoudend").Element("naam") = "NEE" Select bron1
+            Dim loNietAhBronnen = From bron1 In loLastInv.Elements("bronnen").Elements("brontype") Where bron1.Element("asbesthoudend").Element("naam") = "NEE" Select bron1
 
             loNietAhBron = Nothing
 
@@ -326,11 +326,11 @@ Public Class XML2Word
 
             ' Only sources marked NEE are listed here. VERDACHT and JA_INTECHNIUM never reach
             ' this list.
-            If loNietAhBron1.Count = 0 Then
+            If loNietAhBronnen.Count = 0 Then
                 toNietAhBron.Add(New NietAhBron("", "", "", "", "", "", "", ""))
 
             Else
-                For Each ent In loNietAhBron1
+                For Each ent In loNietAhBronnen
 
                     Try
                         lcNaam = ent.Element("naam").Value
@@ -374,7 +374,7 @@ Public Class XML2Word
                         lcMtrWaarde = ""
                     End Try
 
-                    lcOpm = ""
+                    lcOpWaarde = ""
 
                     loNietAhBron = New NietAhBron(lcNaam, lcAHWaarde, lcMatWaarde, lcMerWaarde, lcMtdVwWaarde, lcSmaWaarde, lcMtrWaarde, lcOpWaarde)
                     toNietAhBron.Add(loNietAhBron)
@@ -687,9 +687,7 @@ Public Class XML2Word
 
         Try
 
-            Dim lnBeg As Integer = 1
-
-            For lnX As Integer = lnBeg To toSubItems.Count
+            For lnX As Integer = 1 To toSubItems.Count
                 Dim loEnt As Object = toSubItems.Item(lnX)
                 For Each penProp In loEnt.GetType.GetProperties
                     If penProp.CanRead Then
